@@ -65,6 +65,9 @@ Public Class frmHienHM
         ' HienThi. DuocAn is cleared while this form's own message boxes take focus, so they don't
         ' dismiss it.
         If DuocAn Then
+            ' Under Mono a modal form that is only hidden leaves its owner disabled; a result
+            ' ends ShowDialog cleanly. OK, Cancel and Abort keep theirs.
+            If Me.DialogResult = DialogResult.None Then Me.DialogResult = DialogResult.Cancel
             Me.Hide()
         End If
     End Sub
@@ -89,7 +92,7 @@ Public Class frmHienHM
             'Neu khong co thi thong bao
             If i > Cuoi Then
                 DuocAn = False
-                KQ = MessageBox.Show("Xin bạn hãy chọn ít nhất 1 hạng mục", _
+                KQ = MessageBox.Show(Me, "Xin bạn hãy chọn ít nhất 1 hạng mục", _
                     "Thông báo!", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 DuocAn = DuocAnTruoc
                 Exit Sub
@@ -101,7 +104,7 @@ Public Class frmHienHM
             DuocAn = False
             ' No is the default button, so pressing Enter does not confirm. Any answer but Yes
             ' sets Abort, which closes the dialog, and HienThi then applies nothing.
-            KQ = MessageBox.Show("Bạn có chắc chắn XÓA các hạng mục đã chọn không?", _
+            KQ = MessageBox.Show(Me, "Bạn có chắc chắn XÓA các hạng mục đã chọn không?", _
                 "Xác nhận?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                 Windows.Forms.MessageBoxDefaultButton.Button2)
             DuocAn = DuocAnTruoc
