@@ -36,7 +36,7 @@ Public Class frmHienHM
     ''' </summary>
     Public chkTuyChonKhac As CheckBox
     'Bien hang so
-    Friend Const MaxWith As Integer = 1500
+    Friend Const MaxWidth As Integer = 1500
     Friend Const MaxHeight As Integer = 447
 #End Region
 
@@ -130,11 +130,11 @@ Public Class frmHienHM
             Handles cmdChonCa.Click, cmdBoCa.Click
         ' One handler serves both buttons: the select-all button ticks every item and the
         ' clear-all button unticks them.
-        Dim NoiDung As Boolean = Sender Is Me.cmdChonCa
+        Dim Chon As Boolean = Sender Is Me.cmdChonCa
         Dim i As Short
         Dim Cuoi As Short = clbHangMuc.Items.Count - 1
         For i = 0 To Cuoi
-            clbHangMuc.SetItemChecked(i, NoiDung)
+            clbHangMuc.SetItemChecked(i, Chon)
         Next
     End Sub
 #End Region
@@ -244,9 +244,9 @@ Public Class frmHienHM
         End With
         'Sua frm cung kich thuoc voi checkedlistbox
         Dim iTam As Integer = cUtilities.CheckedListBoxWidth(clbHangMuc, MinWidth)
-        ' Width comes from the list's needed width (at least MinWidth), capped at MaxWith, plus
+        ' Width comes from the list's needed width (at least MinWidth), capped at MaxWidth, plus
         ' the chrome measured in the constructor.
-        If iTam > MaxWith Then iTam = MaxWith
+        If iTam > MaxWidth Then iTam = MaxWidth
         Me.Width = iTam + ChenhRong
         iTam = clbHangMuc.Items.Count
         'Kiem tra xem so luong PT trong clbHangMuc
@@ -299,7 +299,7 @@ Public Class frmHienHM
         ' Adds the box only once. Later calls keep the existing box, its text and its checked
         ' state.
         If Not Me.chkTuyChonKhac Is Nothing Then Exit Sub
-        Dim OldHeght As Integer = clbHangMuc.Height
+        Dim OldHeight As Integer = clbHangMuc.Height
         Dim vLocation As New System.Drawing.Point
         vLocation.X = clbHangMuc.Location.X
         vLocation.Y = clbHangMuc.Location.Y + clbHangMuc.Height + 15
@@ -319,7 +319,7 @@ Public Class frmHienHM
             Me.Controls.Add(chkTuyChonKhac)
         End With
         'Tra lai thuoc tinh cu truoc khi thay doi
-        clbHangMuc.Height = OldHeght
+        clbHangMuc.Height = OldHeight
         vLocation = Nothing
     End Sub
 #End Region
