@@ -159,12 +159,11 @@ Public Class frmHienHM
         'khoi tao cac gia tri xung quanh frmHienHM
         For Chay = 0 To CongTrinh.TongHangMuc
             HangMuc = CongTrinh.HangMucs(Chay)
-            KQ = Me.clbHangMuc.Items.Add(HangMuc.Ten)
+            Me.clbHangMuc.Items.Add(HangMuc.Ten)
             ' Items are added in the same order as HangMucs, so list index Chay maps to work item
             ' Chay, both here and in the write-back loop below.
             clbHangMuc.SetItemChecked(Chay, HangMuc.Hien)
         Next
-        HangMuc = Nothing
         'Dat 'Bo dau' trong dat tinh chat truoc khi hien thi
         DatCheDoPhang(tsHienHM)
         'Mo frm
@@ -183,7 +182,6 @@ Public Class frmHienHM
             'Dem so luong hang muc duoc chon
             If HangMuc.Hien Then TongChon += 1
         Next
-        HangMuc = Nothing
         HienHet = TongChon = CongTrinh.TongHangMuc
         RaiseEvent DaChonHangMucHien(HienHet)
     End Sub
@@ -202,10 +200,9 @@ Public Class frmHienHM
         'khoi tao cac gia tri xung quanh frmHienHM
         For Chay = 0 To CongTrinh.TongHangMuc
             HangMuc = CongTrinh.HangMucs(Chay)
-            KQ = Me.clbHangMuc.Items.Add(HangMuc.Ten)
+            Me.clbHangMuc.Items.Add(HangMuc.Ten)
             clbHangMuc.SetItemChecked(Chay, TickChonHM)
         Next
-        HangMuc = Nothing
         'Dat 'Bo dau' trong dat tinh chat truoc khi hien thi
         If Not tsHienHM Is Nothing Then DatCheDoPhang(tsHienHM)
         'Mo frm
@@ -256,8 +253,6 @@ Public Class frmHienHM
         iTam = 17 + (iTam - 1) * 15 + ChenhCao
         If iTam > MaxHeight Then iTam = MaxHeight
         Me.Height = iTam
-        'Thong tin thua
-        Location = Nothing
     End Sub
 
     'Hien thi cac dong tuong ung voi hang muc
@@ -320,7 +315,6 @@ Public Class frmHienHM
         End With
         'Tra lai thuoc tinh cu truoc khi thay doi
         clbHangMuc.Height = OldHeight
-        vLocation = Nothing
     End Sub
 #End Region
 
